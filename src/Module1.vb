@@ -1,0 +1,7 @@
+Module Module1
+    Dim str As String
+    ''' <summary>
+    ''' Shared by every Form3 window; the next one to load reads it and clears it.
+    ''' </summary>
+    Public flg As Boolean = False
+End Module
