@@ -197,6 +197,12 @@ Public Class Form3
         End If
     End Sub
 
+    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
+            mousePoint = New Point(e.X, e.Y)
+        End If
+    End Sub
+
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
         ' The masked test lets the drag work even if another button is held along with the left
         ' one.
