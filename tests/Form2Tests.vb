@@ -1,51 +1,8 @@
 Imports System.IO
-Imports System.Reflection
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
-''' <summary>
-''' The main window's jobs, through Form2's default instance as the program uses it, in a
-''' temporary working directory whose icons/ folder each test makes.
-''' </summary>
+''' <summary>The main window's jobs, through Form2's default instance as the program uses it.</summary>
 Public Class Form2Tests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-    Public Sub New()
-        Directory.CreateDirectory(Path.Combine(dir, "icons", "sub"))
-        Directory.SetCurrentDirectory(dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            form.Close()
-        Next
-        Directory.SetCurrentDirectory(Path.GetTempPath())
-        Directory.Delete(dir, True)
-    End Sub
-
-    Friend Shared Sub MakeImage(ByVal name As String, ByVal width As Integer, ByVal height As Integer)
-        Using bmp As New Bitmap(width, height)
-            bmp.Save(Path.Combine("icons", name), Imaging.ImageFormat.Png)
-        End Using
-    End Sub
-
-    Friend Shared Function Shown() As Form2
-        Dim form As Form2 = Global.WindowsApplication16.My.Forms.Form2
-        form.Show()
-        Return form
-    End Function
-
-    Friend Shared Sub Handle(ByVal target As Object, ByVal name As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {Nothing, e})
-    End Sub
-
-    ''' <summary>Double-clicks the file selected in Listbox1 and returns the stamp it opens.</summary>
-    Friend Shared Function OpenStamp(ByVal form As Form2) As Form3
-        Handle(form, "ListBox1_MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
-        Return Application.OpenForms.OfType(Of Form3).Last()
-    End Function
+    Inherits IconsFolder
 
     <Fact>
     Public Sub StartListsEveryFileUnderIcons()
@@ -73,9 +30,10 @@ Public Class Form2Tests
         MakeImage("b.png", 10, 10)
         Dim form = Shown()
 
-        form.Listbox1.SelectedIndex = 1
+        Pick(form, "b.png")
 
-        Assert.Equal(form.Listbox1.Items(1), form.PictureBox1.ImageLocation)
+        Assert.Equal(form.Listbox1.Text, form.PictureBox1.ImageLocation)
+        Assert.EndsWith("b.png", form.PictureBox1.ImageLocation)
     End Sub
 
     <Fact>
@@ -106,14 +64,11 @@ Public Class Form2Tests
     <Fact>
     Public Sub DraggingAStampMovesItByTheMouseOffset()
         MakeImage("a.png", 30, 20)
-        Dim form = Shown()
-        form.Listbox1.SelectedIndex = 0
-        Dim stamp = OpenStamp(form)
+        Dim stamp = OpenStamp(Shown(), "a.png")
         Dim start = stamp.Location
-        Dim raise = Sub(name As String, e As MouseEventArgs) GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(stamp, {e})
 
-        raise("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-        raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 25, 17, 0))
+        Raise(stamp, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Raise(stamp, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 25, 17, 0))
 
         Assert.Equal(New Point(start.X + 15, start.Y + 7), stamp.Location)
     End Sub
