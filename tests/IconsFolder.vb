@@ -46,7 +46,7 @@ Public MustInherit Class IconsFolder
 
     ''' <summary>Selects the file whose path ends with name in Listbox1.</summary>
     Protected Shared Sub Pick(ByVal form As Form2, ByVal name As String)
-        form.Listbox1.SelectedIndex = form.Listbox1.FindStringExact(form.Listbox1.Items.Cast(Of String).Single(Function(s) s.EndsWith(name)))
+        form.Listbox1.SelectedItem = form.Listbox1.Items.Cast(Of String).Single(Function(s) s.EndsWith(name))
     End Sub
 
     ''' <summary>Double-clicks the file in Listbox1 and returns the stamp it opens.</summary>
