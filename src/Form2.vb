@@ -62,7 +62,7 @@ Public Class Form2
 
             ' listBox 追加 
             Listbox1.Items.AddRange(files)
-            Listbox1.SelectedIndex = Listbox1.Items.Item(1)
+            Listbox1.SelectedItem = Listbox1.Items.Item(1)
 
         Catch
 
@@ -77,10 +77,14 @@ Public Class Form2
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim files() As String
-        files = System.IO.Directory.GetFiles("./icons", "*", SearchOption.AllDirectories)
-        Listbox1.Items.Clear()
-        Listbox1.Items.AddRange(files)
+        Try
+            Dim files() As String
+            files = System.IO.Directory.GetFiles("./icons", "*", SearchOption.AllDirectories)
+            Listbox1.Items.Clear()
+            Listbox1.Items.AddRange(files)
+        Catch
+
+        End Try
 
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -117,8 +121,12 @@ Public Class Form2
     End Sub
 
     Private Sub 標準に戻すToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 標準に戻すToolStripMenuItem.Click
-        Dim l As String = ListBox2.Text
-        f(Integer.Parse(l.Split("-"c)(0))).def()
+        Try
+            Dim l As String = ListBox2.Text
+            f(Integer.Parse(l.Split("-"c)(0))).def()
+        Catch
+
+        End Try
     End Sub
 
     Public Function All_Del()

@@ -167,6 +167,7 @@ Public Class Form3
                 SetLayeredWindow(Bmp2)
                 flg = False
             Catch
+                MessageBox.Show("画像がない" & vbNewLine & vbNewLine & "かな", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
         Else
@@ -177,6 +178,7 @@ Public Class Form3
                 W = Bmp.Width
                 SetLayeredWindow(Bmp)
             Catch ex As Exception
+                MessageBox.Show("画像がない" & vbNewLine & vbNewLine & "かな", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
         End If
@@ -276,6 +278,8 @@ Public Class Form3
 
             Dim Bmp2 As New Bitmap(Bmp, W, H)
             SetLayeredWindow(Bmp2)
+            Bmp2.Dispose()
+            Bmp.Dispose()
 
         Catch ex As Exception
         End Try
@@ -289,6 +293,8 @@ Public Class Form3
             W = W * 0.9
             Dim Bmp2 As New Bitmap(Bmp, W, H)
             SetLayeredWindow(Bmp2)
+            Bmp2.Dispose()
+            Bmp.Dispose()
         Catch ex As Exception
             MessageBox.Show("画像がない" & vbNewLine & vbNewLine & "かな", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -326,6 +332,8 @@ Public Class Form3
                 W = W * 0.9
                 Dim Bmp2 As New Bitmap(Bmp, W, H)
                 SetLayeredWindow(Bmp2)
+                Bmp2.Dispose()
+                Bmp.Dispose()
             Catch EX1 As Exception
                 MessageBox.Show("画像がない" & vbNewLine & vbNewLine & "かな", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -338,6 +346,8 @@ Public Class Form3
                 W = W * 1.1
                 Dim Bmp4 As New Bitmap(Bmp3, W, H)
                 SetLayeredWindow(Bmp4)
+                Bmp4.Dispose()
+                Bmp3.Dispose()
             Catch EX2 As Exception
                 MessageBox.Show("画像がない" & vbNewLine & vbNewLine & "かな", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try

@@ -46,6 +46,10 @@ Public Class Form2Tests
 
         Assert.Equal(2, form.Listbox1.Items.Count)
         Assert.Contains(form.Listbox1.Items.Cast(Of String), Function(s) s.EndsWith("new.png"))
+
+        Directory.Delete("icons", True)
+        form.Button1.PerformClick()
+        Assert.True(form.Visible)
     End Sub
 
     <Fact>

@@ -57,6 +57,8 @@ Public Class Form3Tests
         Raise(stamp, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
         Assert.Equal(New Size(297, 198), stamp.Size)
 
+        form.標準に戻すToolStripMenuItem.PerformClick()
+        Assert.Equal(New Size(297, 198), stamp.Size)
         form.ListBox2.SelectedIndex = 0
         form.標準に戻すToolStripMenuItem.PerformClick()
         Assert.Equal(New Size(300, 200), stamp.Size)

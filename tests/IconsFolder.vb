@@ -31,9 +31,14 @@ Public MustInherit Class IconsFolder
         End Using
     End Sub
 
-    ''' <summary>Shows Form2's default instance, as the program's start does.</summary>
+    ''' <summary>
+    ''' Shows Form2's default instance, as the program's start does. Mono's PictureBox loads an
+    ''' ImageLocation in the background and throws when the next one comes before a message loop
+    ''' has ended that load, so the preview loads at once here.
+    ''' </summary>
     Protected Shared Function Shown() As Form2
         Dim form As Form2 = Global.WindowsApplication16.My.Forms.Form2
+        form.PictureBox1.WaitOnLoad = True
         form.Show()
         Return form
     End Function
