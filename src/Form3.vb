@@ -20,7 +20,7 @@ Public Class Form3
 
     Public Sub New()
         InitializeComponent()
-        AddHandler MyBase.MouseDown, AddressOf Form1_MouseDown
+        AddHandler MyBase.MouseDown, AddressOf Form3_MouseDown
     End Sub
 
 #Region "DllImport"
@@ -184,28 +184,28 @@ Public Class Form3
         End If
     End Sub
 
-    Private Sub form1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
+    Private Sub Form3_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
 
         ' Double-click closes a window only while Form2.CheckBox1 is checked. With Shift held,
         ' every window showing the same image closes.
         If Form2.CheckBox1.Checked = True Then
             If My.Computer.Keyboard.ShiftKeyDown Then
-                    Form2.All_Del2(TextBox1.Text)
+                Form2.All_Del2(TextBox1.Text)
 
             Else
-        Call del()
+                Call del()
 
             End If
         End If
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub Form3_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
         If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
             mousePoint = New Point(e.X, e.Y)
         End If
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub Form3_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
         ' The masked test lets the drag work even if another button is held along with the left
         ' one.
         If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
@@ -322,7 +322,7 @@ Public Class Form3
         Return 0
     End Function
 
-    Private Sub form1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
+    Private Sub Form3_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         ' Each wheel event zooms one 10% step whatever the size of Delta. A Delta of 0 does
         ' nothing.
         If e.Delta < 0 Then
