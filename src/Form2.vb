@@ -129,7 +129,7 @@ Public Class Form2
         End Try
     End Sub
 
-    Public Function All_Del()
+    Public Sub All_Del()
 
         ' Going up to i includes the unused next slot, which the Nothing check skips.
         For q = 0 To i
@@ -140,8 +140,8 @@ Public Class Form2
                 f(q).del()
             End If
         Next
-    End Function
-    Public Function All_Del2(ByVal str As String)
+    End Sub
+    Public Sub All_Del2(ByVal str As String)
 
         For q = 0 To i
             If f(q) Is Nothing Then Continue For
@@ -150,12 +150,12 @@ Public Class Form2
                 f(q).del()
             End If
         Next
-    End Function
+    End Sub
 
     Private Sub 一斉に閉じるShiftﾀﾞﾌﾞﾙｸﾘｯｸToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 一斉に閉じるShiftﾀﾞﾌﾞﾙｸﾘｯｸToolStripMenuItem.Click
         All_Del()
     End Sub
-    Public Function disp()
+    Public Sub disp()
 
         Try
             flg = True
@@ -171,7 +171,7 @@ Public Class Form2
 
         End Try
 
-    End Function
+    End Sub
     Private Sub 表示CtrlﾀﾞﾌﾞﾙｸﾘｯｸToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示CtrlﾀﾞﾌﾞﾙｸﾘｯｸToolStripMenuItem.Click
         disp()
     End Sub
