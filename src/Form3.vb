@@ -242,11 +242,10 @@ Public Class Form3
     End Sub
 
     Public Function del()
-        ' This local str shadows the field, so the image path is read as Me.str below.
-        Dim str(10000) As String
-        str = DirectCast(ArrayList.Adapter(Form2.ListBox2.Items).ToArray(GetType(String)), String())
+        Dim entries() As String
+        entries = DirectCast(ArrayList.Adapter(Form2.ListBox2.Items).ToArray(GetType(String)), String())
 
-        For i As Integer = 0 To str.Length - 1
+        For i As Integer = 0 To entries.Length - 1
             ' Entries read as TextBox2 text, a hyphen, then the path, for example "3-a.png". Only
             ' the first match is removed before the form closes.
             If Form2.ListBox2.Items(i) = TextBox2.Text & "-" & Me.str And Form2.ListBox2.Items.Count > 0 Then
