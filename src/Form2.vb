@@ -7,7 +7,6 @@ Public Class Form2
     ''' in ListBox2.
     ''' </summary>
     Dim i As Integer = 0
-    Dim obj As Object()
     Dim f(10000) As Form3
     Private Sub ListBox1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Listbox1.MouseDoubleClick
 

@@ -1,5 +1,4 @@
 Module Module1
-    Dim str As String
     ''' <summary>
     ''' Shared by every Form3 window; the next one to load reads it and clears it.
     ''' </summary>
